@@ -9,7 +9,9 @@ Public Class DataGridViewDropDownComboBoxCell
     End Sub
 
     Public Overrides Sub InitializeEditingControl(rowIndex As Integer, initialFormattedValue As Object, dataGridViewCellStyle As DataGridViewCellStyle)
-        MyBase.InitializeEditingControl(rowIndex, initialFormattedValue, dataGridViewCellStyle)
+        ' Mono's DataGridViewTextBoxCell puts a text box of its own into the grid here, in place of
+        ' the control that EditType names, and Mono's grid does the rest of this set-up itself.
+        If Type.GetType("Mono.Runtime") Is Nothing Then MyBase.InitializeEditingControl(rowIndex, initialFormattedValue, dataGridViewCellStyle)
 
         ' The grid builds its editing control from EditType, so this cast holds only while
         ' EditType names this control type.

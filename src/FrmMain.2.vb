@@ -164,7 +164,7 @@ Partial Public Class FrmMain
     Private Sub LoadTreenodeDir(rootDir As String, rootNode As TreeNode, Optional IncludeImage As Boolean = False)
 
         ' Folders are added before files, so they list first under each node.
-        For Each dir In Directory.GetDirectories(rootDir)
+        For Each dir As String In Directory.GetDirectories(rootDir)
             Dim strs = dir.Split(Path.DirectorySeparatorChar)
             Dim newNode = rootNode.Nodes.Add(strs.Last)
             If IncludeImage Then

@@ -97,7 +97,7 @@ Partial Public Class FrmMain
     Private Sub SaveToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SaveToolStripMenuItem.Click, TSBSave.Click
         Me.SaveTab(Me.TCEditor.SelectedTab)
     End Sub
-    Private Sub SaveAsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SaveAsToolStripMenuItem.Click, TSBSaveAll.Click
+    Private Sub SaveAsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SaveAsToolStripMenuItem.Click, TSBSaveAs.Click
         Me.SaveTab(Me.TCEditor.SelectedTab, True)
     End Sub
     Private Sub SaveAllToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SaveAllToolStripMenuItem.Click, TSBSaveAll.Click
@@ -286,6 +286,9 @@ Partial Public Class FrmMain
         End If
 
         Me.TCEditor.SuspendLayout()
+        ' Mono moves the focus out of a removed page through the tab control's selected index,
+        ' which is out of range once the last page goes, so the focus leaves the page first.
+        Me.TCEditor.Select()
         Me.TCEditor.TabPages.Remove(tp)
         ' At least one tab always stays open. Closing the last one adds an empty untitled tab.
         If Me.TCEditor.TabCount = 0 Then NewTab("")

@@ -60,6 +60,9 @@ Public Class MELLANIARichTextBox
                         Locked = True
                         Colouring = True
                         Me.Rtf = Rtf
+                        ' Mono reads the Rtf's closing paragraph mark back as one more line
+                        ' break, which is removed so the text stays as typed.
+                        If TextLength > Text.Length Then Me.Select(Text.Length, TextLength - Text.Length) : SelectedText = ""
                         Colouring = False
 
                         ' Assigning Rtf resets the selection and scroll, so both are put back from
@@ -247,7 +250,7 @@ Public Class MELLANIARichTextBox
     Public Sub HighlightSyntax()
         ' Every call starts a new task; UpdateText drops any result whose text no longer matches.
         Dim Syntax As New Task(AddressOf SyntaxHighlighting)
-        Syntax.Start()
+        Syntax.Start(TaskScheduler.FromCurrentSynchronizationContext())
     End Sub
 
     Private Sub SyntaxHighlighting()

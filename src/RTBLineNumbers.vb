@@ -83,7 +83,7 @@ Public Class RTBLineNumbers
         ' Easy referencing.
         With Me.rtb
             ' Get the height between two lines.
-            Dim LineHeight As Single = CSng(.GetPositionFromCharIndex(.GetFirstCharIndexFromLine(1)).Y _
+            Dim LineHeight As Single = CSng(.GetPositionFromCharIndex(Math.Max(0, .GetFirstCharIndexFromLine(1))).Y _
             - .GetPositionFromCharIndex(.GetFirstCharIndexFromLine(0)).Y)
 
             ' Fallback.
