@@ -29,13 +29,15 @@ Public Class FrmCommandParameters
     End Property
 
     ''' <summary>
-    ''' A required parameter left empty is refused, and the dialog stays open.
+    ''' OK with a required parameter left empty is refused, and the dialog stays open.
     ''' </summary>
-    Private Sub BtnOK_Click(sender As Object, e As EventArgs) Handles BtnOK.Click
+    Private Sub FrmCommandParameters_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        If DialogResult <> DialogResult.OK Then Exit Sub
         DGVParameters.EndEdit()
         For Each Row As DataGridViewRow In DGVParameters.Rows
             If Row.Cells(ColRequired.Index).Value AndAlso String.IsNullOrWhiteSpace(Row.Cells(ColValue.Index).Value) Then
                 MessageBox.Show(Row.Cells(ColName.Index).Value & " can not be empty.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                e.Cancel = True
                 DialogResult = DialogResult.None
                 Exit Sub
             End If

@@ -14,6 +14,7 @@ Public Module Ui
     ''' </summary>
     Public ReadOnly Seen As New List(Of String)
     Private _Main As FrmMain
+    Private AnswerFailure As Exception
 
     ''' <summary>
     ''' Runs Action on the UI thread and waits for it; each answer takes the next dialog that opens.
@@ -23,6 +24,7 @@ Public Module Ui
         If Pump Is Nothing Then StartThread()
         Seen.Clear()
         Answers.Clear()
+        AnswerFailure = Nothing
         For Each A In Given
             Answers.Enqueue(A)
         Next
@@ -38,6 +40,7 @@ Public Module Ui
                                                End Try
                                            End Sub))
         If Not Done.WaitOne(60000) Then Throw New TimeoutException("The UI thread did not finish; dialogs seen: " & String.Join(" | ", Seen))
+        If Failure Is Nothing Then Failure = AnswerFailure
         If Failure IsNot Nothing Then Throw New Exception(Failure.Message & " | dialogs seen: " & String.Join(" | ", Seen), Failure)
         If Answers.Count > 0 Then Throw New Exception(Answers.Count & " expected dialog(s) did not open; dialogs seen: " & String.Join(" | ", Seen))
     End Sub
@@ -75,7 +78,15 @@ Public Module Ui
             Seen.Add(F.Text & ": " & DialogText(F))
             Dim Answer As Action(Of Form) = If(Answers.Count > 0, Answers.Dequeue(), Sub(x) x.Close())
             ' Answered after this tick returns, so a dialog that the answer opens is found too.
-            F.BeginInvoke(New MethodInvoker(Sub() Answer(F)))
+            ' A failing answer closes its dialog and fails the run.
+            F.BeginInvoke(New MethodInvoker(Sub()
+                                                Try
+                                                    Answer(F)
+                                                Catch ex As Exception
+                                                    AnswerFailure = ex
+                                                    F.Close()
+                                                End Try
+                                            End Sub))
         Next
     End Sub
 
@@ -107,6 +118,17 @@ Public Module Ui
     End Function
 
     ''' <summary>
+    ''' Answers a dialog of the program: the action fills it in, then its button with this text is
+    ''' clicked.
+    ''' </summary>
+    Public Function Fill(Of T As Form)(Action As Action(Of T), Button As String) As Action(Of Form)
+        Return Sub(F)
+                   Action(CType(F, T))
+                   Click(Button)(F)
+               End Sub
+    End Function
+
+    ''' <summary>
     ''' Answers an open or save file dialog with this path.
     ''' </summary>
     Public Function ChooseFile(Path As String) As Action(Of Form)
@@ -129,7 +151,8 @@ Public Module Ui
     End Function
 
     ''' <summary>
-    ''' The program's main form, started once as the program starts it, with one blank tab.
+    ''' The program's main form, started once as the program starts it, with one blank tab and the
+    ''' default functions.
     ''' </summary>
     Public Function Main() As FrmMain
         If _Main Is Nothing Then
@@ -143,6 +166,8 @@ Public Module Ui
                     Tab.Text = Tab.Text.TrimStart("*"c)
                 Next
                 _Main.TSBCloseAll.PerformClick()
+                FrmMain.S.ResetFunctions()
+                _Main.LoadFunctions()
             End Sub)
         Return _Main
     End Function
