@@ -212,4 +212,21 @@ Public Class EditTests
                    Assert.Equal(2, Main.CurrentEditor.SelectionStart)
                End Sub)
     End Sub
+    ''' <summary>
+    ''' The line-number gutter numbers a one-line text and widens with the line count.
+    ''' </summary>
+    <Fact>
+    Public Sub LineNumbersPaintAndFitTheLineCount()
+        Dim Main = Ui.Main()
+        Ui.Run(Sub()
+                   Dim Gutter = Main.TCEditor.SelectedTab.Controls.OfType(Of RTBLineNumbers).Single
+                   Main.CurrentEditor.Text = "AddMission(""m1"");"
+                   Dim Narrow = Gutter.Width
+                   Using Image As New Bitmap(Gutter.Width, 50), G = Graphics.FromImage(Image)
+                       Ui.Raise(Gutter, "OnPaint", New PaintEventArgs(G, New Rectangle(0, 0, Gutter.Width, 50)))
+                   End Using
+                   Main.CurrentEditor.Text = String.Join(vbLf, Enumerable.Range(1, 1000))
+                   Assert.True(Gutter.Width > Narrow)
+               End Sub)
+    End Sub
 End Class

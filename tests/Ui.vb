@@ -69,6 +69,11 @@ Public Module Ui
         T.IsBackground = True
         T.Start()
         Ready.WaitOne()
+        ' Mono can wait forever at exit for a thread that waits for X events, so it is ended first.
+        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub()
+                                                            Pump.BeginInvoke(New MethodInvoker(AddressOf Application.ExitThread))
+                                                            T.Join(5000)
+                                                        End Sub
     End Sub
 
     Private Sub AnswerDialogs(sender As Object, e As EventArgs)
@@ -185,6 +190,6 @@ Public Module Ui
     ''' Calls a protected member of a control, as the control itself would on a user's action.
     ''' </summary>
     Public Sub Raise(Target As Object, Method As String, ParamArray Args() As Object)
-        Target.GetType().GetMethod(Method, BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.Public, Nothing, Args.Select(Function(x) x.GetType()).ToArray, Nothing).Invoke(Target, Args)
+        Target.GetType().GetMethods(BindingFlags.NonPublic Or BindingFlags.Instance).First(Function(x) x.Name = Method AndAlso x.GetParameters.Length = Args.Length).Invoke(Target, Args)
     End Sub
 End Module
