@@ -3,8 +3,8 @@ Imports System.Threading.Tasks
 Imports System.Timers
 
 ''' <summary>
-''' Editor that recolours its text on a background task once typing pauses for 500 ms, carries tab
-''' indentation onto new lines, and indents or unindents every selected line with Tab or Shift+Tab.
+''' Editor that recolours its text in a task on its UI thread once typing pauses for 500 ms, carries
+''' tab indentation onto new lines, and indents or unindents every selected line with Tab or Shift+Tab.
 ''' </summary>
 Public Class MELLANIARichTextBox
     Inherits RichTextBox
@@ -249,6 +249,8 @@ Public Class MELLANIARichTextBox
 
     Public Sub HighlightSyntax()
         ' Every call starts a new task; UpdateText drops any result whose text no longer matches.
+        ' The task runs on the UI thread, as Mono's Windows Forms stops answering when the off-screen
+        ' box is made on another thread.
         Dim Syntax As New Task(AddressOf SyntaxHighlighting)
         Syntax.Start(TaskScheduler.FromCurrentSynchronizationContext())
     End Sub

@@ -55,4 +55,47 @@ Public Class AppTests
         Assert.Contains("boom", Ui.Seen(0))
         Assert.False(Args.ExitApplication)
     End Sub
+    ''' <summary>
+    ''' Runs xdotool, as a user's keys and window look-ups, and returns what it printed.
+    ''' </summary>
+    Private Shared Function XDoTool(Arguments As String) As String
+        Using Tool = Process.Start(New ProcessStartInfo("xdotool", Arguments) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            Dim Output = Tool.StandardOutput.ReadToEnd()
+            Tool.WaitForExit()
+            Return Output
+        End Using
+    End Function
+
+    Private Shared Function EditorWindows() As String()
+        Return XDoTool("search --name ""^new 1 - SHAR Script Helper$""").Split({vbLf}, StringSplitOptions.RemoveEmptyEntries)
+    End Function
+
+    ''' <summary>
+    ''' New Window (Ctrl+Shift+N) in the started program starts another instance of it.
+    ''' </summary>
+    <Fact>
+    Public Sub NewWindowStartsAnotherInstance()
+        Ui.Main()
+        Dim Program = GetType(FrmMain).Assembly
+        Ui.Run(Sub()
+                   Dim Saved As New Settings With {.LastVersion = Program.GetName().Version}
+                   Saved.Save()
+               End Sub)
+        Dim Before = EditorWindows().Length
+        Process.Start("mono", """" & Program.Location & """")
+        Try
+            For Tries = 1 To 300
+                If EditorWindows().Length > Before Then Exit For
+                Threading.Thread.Sleep(100)
+            Next
+            XDoTool("windowfocus --sync " & EditorWindows().Last & " key ctrl+shift+n")
+            For Tries = 1 To 300
+                If EditorWindows().Length > Before + 1 Then Exit For
+                Threading.Thread.Sleep(100)
+            Next
+            Assert.Equal(Before + 2, EditorWindows().Length)
+        Finally
+            Process.Start("pkill", "-f """ & Program.Location & """").WaitForExit()
+        End Try
+    End Sub
 End Class
