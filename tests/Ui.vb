@@ -57,8 +57,7 @@ Public Module Ui
         Dim Ready As New Threading.ManualResetEvent(False)
         Dim T As New Threading.Thread(Sub()
                                           Pump = New Form
-                                          Pump.CreateControl()
-                                          Dim H = Pump.Handle
+                                          Dim Handle = Pump.Handle
                                           Dim Tmr As New Timer With {.Interval = 100}
                                           AddHandler Tmr.Tick, AddressOf AnswerDialogs
                                           Tmr.Start()
