@@ -418,20 +418,14 @@ Partial Public Class FrmMain
             If S.AskIan Then
                 sb.Append(" // <<<===--- ASK ROB ABOUT THIS COMMAND.")
             End If
-            sb.AppendLine()
 
-            ' RichTextBox stores a line break as one character, so the two-character CRLF from
-            ' AppendLine counts once; hence -1. Example: start 10, "Foo();" plus CRLF is 8 long,
-            ' so the cursor goes to 17, the start of the next line.
-            newSelectionStart = newSelectionStart + sb.Length - 1
-
-            If Not String.IsNullOrWhiteSpace(Func.Suffix) Then
-                sb.Append(Func.Suffix)
-
-                'Subtract 2 here because we added a \r\n to make the function
-                'name go on its own line. That way we position the text cursor
-                'on the new line instead of the last char of the suffix
-                newSelectionStart = newSelectionStart - 2
+            ' The cursor goes to the start of the line after the call. With a suffix it goes to
+            ' the end of the body line instead, so the line break and the suffix come after it.
+            Dim AfterCursor As String = ""
+            If String.IsNullOrWhiteSpace(Func.Suffix) Then
+                sb.AppendLine()
+            Else
+                AfterCursor = Environment.NewLine & Func.Suffix
             End If
 
             'Mimic copying indentation from previous line
@@ -440,13 +434,14 @@ Partial Public Class FrmMain
                 ' Tabs go only after line feeds, so the first line is not indented; it lands at
                 ' the cursor, which already has the current line's indent.
                 sb.Replace(vbLf, vbLf & New String(Chr(9), CurrentLineIndent))
-                ' Only the tabs added after the line break that ends the call come before the
-                ' cursor, so it moves by one indent block.
-                newSelectionStart += CurrentLineIndent
+                AfterCursor = AfterCursor.Replace(vbLf, vbLf & New String(Chr(9), CurrentLineIndent))
             End If
 
-            'Insert the text
+            'Insert the text. The box gives the cursor's place after the part before it, as it
+            'counts a CR LF as one character on Windows and as two on Mono.
             rtb.SelectedText = sb.ToString
+            newSelectionStart = rtb.SelectionStart
+            rtb.SelectedText = AfterCursor
 
             'Set the new selection start and reset the length
             rtb.SelectionStart = newSelectionStart
@@ -477,8 +472,7 @@ Partial Public Class FrmMain
                 'Insert the text
                 rtb.SelectedText = templateText
 
-                'Set the new selection start and reset the length
-                rtb.SelectionStart = rtb.SelectionStart + templateText.Length
+                'The cursor already stands after the template; reset the length
                 rtb.SelectionLength = 0
 
                 rtb.ResumeLayout()

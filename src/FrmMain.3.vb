@@ -77,7 +77,8 @@ Partial Public Class FrmMain
                     Editor.Tag = SFD.FileName
                     ' The plain file name carries no "*", so the unsaved marker is cleared.
                     tp.Text = IO.Path.GetFileName(SFD.FileName)
-                    Me.Text = SFD.FileName & " - SHAR Script Helper"
+                    ' The title follows the selected tab, which need not be the one saved.
+                    FixTitle()
                     Editor.LastSavedText = Editor.Text
                 End If
             End Using
@@ -85,9 +86,9 @@ Partial Public Class FrmMain
             Try
                 IO.File.WriteAllText(Editor.Tag, Editor.Text)
                 ' A leading "*" on the tab caption and the window title marks unsaved changes. It
-                ' is removed only after a successful write.
+                ' is removed only after a successful write, and the title follows the selected tab.
                 If tp.Text.StartsWith("*") Then tp.Text = tp.Text.Substring(1)
-                If Me.Text.StartsWith("*") Then Me.Text = Me.Text.Substring(1)
+                FixTitle()
                 Editor.LastSavedText = Editor.Text
             Catch ex As Exception
                 MessageBox.Show("There was an error saving your file:" & Environment.NewLine & ex.ToString, "Error saving", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -156,11 +157,11 @@ Partial Public Class FrmMain
 
 #Region "Drag-Drop Files"
     Private Sub FrmMain_DragEnter(sender As Object, e As DragEventArgs) Handles Me.DragEnter
-        ' "FileNameW" is the Unicode file-name drop format. Any other dragged data is refused.
-        e.Effect = If(e.Data.GetDataPresent("FileNameW"), DragDropEffects.Copy, DragDropEffects.None)
+        ' FileDrop carries the paths of all the dropped files. Any other dragged data is refused.
+        e.Effect = If(e.Data.GetDataPresent(DataFormats.FileDrop), DragDropEffects.Copy, DragDropEffects.None)
     End Sub
     Private Sub FrmMain_DragDrop(sender As Object, e As DragEventArgs) Handles Me.DragDrop
-        Dim Paths As String() = e.Data.GetData("FileNameW")
+        Dim Paths As String() = e.Data.GetData(DataFormats.FileDrop)
         For Each file In Paths
             NewTab(file)
         Next
@@ -482,8 +483,9 @@ Partial Public Class FrmMain
         With Me.CurrentEditor
             If .SelectedText.StartsWith("/*") AndAlso .SelectedText.TrimEnd.EndsWith("*/") Then
                 .SelectionLength = .SelectedText.IndexOf("*/") + 2
-                .SelectedText = .SelectedText.Substring(2, .SelectionLength - 4)
-            ElseIf .SelectedText.StartsWith("//") Then
+                .SelectedText = .SelectedText.Substring(2, .SelectedText.Length - 4)
+            ' A selection of one line that starts with "//"; several lines go to the loop below.
+            ElseIf .SelectedText.StartsWith("//") AndAlso Not .SelectedText.Contains(vbLf) Then
                 .SelectedText = .SelectedText.Substring(2)
             ' The caret sits just before "//", with nothing selected.
             ElseIf .SelectionLength = 0 AndAlso .TextLength - .SelectionStart >= 2 AndAlso .Text.Substring(.SelectionStart, 2) = "//" Then
@@ -505,7 +507,7 @@ Partial Public Class FrmMain
                 Dim NewLinesCount As Integer = .SelectedText.Split(New Char() {vbLf}).Length
                 If NewLinesCount > 1 Then
                     For tix As Integer = 1 To NewLinesCount
-                        If .Text.Substring(LineStartPos, 2) <> "//" Then Exit For
+                        If Not .Text.Substring(LineStartPos).StartsWith("//") Then Exit For
                         .SelectionStart = LineStartPos
                         .SelectionLength = 2
                         .SelectedText = ""

@@ -40,6 +40,8 @@ Partial Public Class FrmMain
             .SelectionStart = 0
             .SelectionLength = .TextLength
         End With
+        ' Mono raises no SelectionChanged for a selection made in code, so the menus follow it here.
+        StatusLabel()
     End Sub
 
     Private Sub FileToolStripMenuItem_DropDownOpening(sender As Object, e As EventArgs) Handles FileToolStripMenuItem.DropDownOpening
@@ -137,7 +139,7 @@ Partial Public Class FrmMain
                 ' "C:\Game\", folder "art" and file "car.p3d", the result is "art\car.p3d".
                 path.RemoveAt(0)
                 With CurrentEditor
-                    .SelectedText = IO.Path.Combine(path.ToArray)
+                    .SelectedText = String.Join("\", path)
                     ' Collapses the selection so the caret sits after the inserted text.
                     .SelectionLength = 0
                     .Focus()

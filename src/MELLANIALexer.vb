@@ -436,7 +436,7 @@ Public Class MELLANIALexer
                     Result.Append(vbTab)
                 Next
 
-                Result.Append("Game.EndIf()")
+                Result.AppendLine("Game.EndIf()")
 
                 Indent -= 1
                 Continue Do

@@ -51,8 +51,12 @@ Public Class MELLANIARichTextBox
                 'Var for checking if the colours are still in sync meaning our rtf arguments can be used
                 If Me.Text = Text Then
                     Try
-                        Dim SS As Integer = SelectionStart
-                        Dim SL As Integer = SelectionLength
+                        ' Mono's box keeps a CR LF as two characters until this pass, whose Rtf
+                        ' gives LF alone, as Windows' box does; so the selection is counted without
+                        ' the CRs. The selected text's length is taken, as Mono's SelectionLength
+                        ' reads back more than that when the selection spans line breaks.
+                        Dim SS As Integer = Text.Substring(0, SelectionStart).Replace(vbCrLf, vbLf).Length
+                        Dim SL As Integer = SelectedText.Replace(vbCrLf, vbLf).Length
                         Dim Scroll As Point = ScrollPosition
                         ' Locking stops the control flashing while the whole Rtf is swapped, and
                         ' Colouring stops that swap restarting the timer, which would otherwise
@@ -62,7 +66,8 @@ Public Class MELLANIARichTextBox
                         Me.Rtf = Rtf
                         ' Mono reads the Rtf's closing paragraph mark back as one more line
                         ' break, which is removed so the text stays as typed.
-                        If TextLength > Text.Length Then Me.Select(Text.Length, TextLength - Text.Length) : SelectedText = ""
+                        Dim Length As Integer = Text.Replace(vbCrLf, vbLf).Length
+                        If TextLength > Length Then Me.Select(Length, TextLength - Length) : SelectedText = ""
                         Colouring = False
 
                         ' Assigning Rtf resets the selection and scroll, so both are put back from
@@ -70,8 +75,10 @@ Public Class MELLANIARichTextBox
                         SelectionStart = SS
                         SelectionLength = SL
                         ' Sets the typing colour at the caret to black; a non-empty selection also
-                        ' turns black until the next pass.
-                        SelectionColor = Color.Black
+                        ' turns black until the next pass. Mono keeps a caret's colour as an empty
+                        ' run of text, which its box fails to draw once a cut ends at it, so there
+                        ' the caret keeps the colour beside it.
+                        If SL > 0 OrElse Type.GetType("Mono.Runtime") Is Nothing Then SelectionColor = Color.Black
 
                         'Reset the scroll bar to where it was before
                         ScrollPosition = Scroll
@@ -162,6 +169,9 @@ Public Class MELLANIARichTextBox
     Protected Overrides Sub OnKeyPress(e As KeyPressEventArgs)
         MyBase.OnKeyPress(e)
         If e.KeyChar = vbCr Then
+            ' Mono's box puts Enter's line break in only after KeyPress, so here it is put in
+            ' first, before the indent that follows it.
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then SelectedText = vbLf : e.Handled = True
             Dim indent As Integer = GetCurrentLineIndentLevel()
             If indent > 0 Then
                 SelectedText = New String(vbTab, indent)

@@ -23,28 +23,41 @@ Public Class EditTests
                End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Select All enables Cut, Copy and Delete in both menus, and Select All then Cut after a
+    ''' colouring pass leaves an empty editor that still draws.
+    ''' </summary>
     <Fact>
     Public Sub ClipboardItemsWorkOnTheSelection()
         Dim Main = Ui.Main()
         Ui.Run(Sub()
-                   Dim Rtb = Main.CurrentEditor
-                   Rtb.SelectedText = "AddMission"
+                   Main.CurrentEditor.SelectedText = "AddMission();"
                    Assert.False(Main.CutToolStripMenuItem.Enabled)
+               End Sub)
+        Ui.Wait(900)
+        Ui.Run(Sub()
+                   Dim Rtb = Main.CurrentEditor
                    Main.SelectAllToolStripMenuItem.PerformClick()
-                   Ui.Raise(Rtb, "OnSelectionChanged", EventArgs.Empty)
-                   Assert.True(Main.CutToolStripMenuItem1.Enabled)
+                   Assert.True(Main.CutToolStripMenuItem.Enabled AndAlso Main.CopyToolStripMenuItem1.Enabled AndAlso Main.DeleteToolStripMenuItem1.Enabled)
+                   Main.TSBCut.PerformClick()
+                   Rtb.Refresh()
+                   Assert.Equal("", Rtb.Text)
+                   Main.PasteToolStripMenuItem1.PerformClick()
+                   Assert.Equal("AddMission();", Rtb.Text)
+                   Main.SelectAllToolStripMenuItem1.PerformClick()
                    Main.TSBCopy.PerformClick()
                    Rtb.Select(3, 7)
                    Main.TSBCut.PerformClick()
-                   Assert.Equal("Add", Rtb.Text)
+                   Assert.Equal("Add();", Rtb.Text)
                    Rtb.Select(0, 0)
                    Main.PasteToolStripMenuItem1.PerformClick()
-                   Assert.Equal("MissionAdd", Rtb.Text)
+                   Assert.Equal("MissionAdd();", Rtb.Text)
                    Rtb.Select(0, 1)
                    Ui.Raise(Rtb, "OnSelectionChanged", EventArgs.Empty)
                    Main.DeleteToolStripMenuItem.PerformClick()
-                   Assert.Equal("issionAdd", Rtb.Text)
+                   Assert.Equal("issionAdd();", Rtb.Text)
                End Sub)
+        Assert.Empty(Ui.Seen)
     End Sub
 
     <Fact>
@@ -68,10 +81,14 @@ Public Class EditTests
     ''' <summary>
     ''' Uncomment: a selection starting with "//"; the caret before "//", between its slashes,
     ''' after it on the line, and inside a block comment; a selection over several lines loses one
-    ''' "//" per line.
+    ''' "//" per line, whether or not it starts with "//", up to a line too short to hold one; a
+    ''' selected block comment over two lines.
     ''' </summary>
     <Theory>
-    <InlineData("//a" & vbLf & "//b", 0, 6, "a" & vbLf & "//b")>
+    <InlineData("//a", 0, 3, "a")>
+    <InlineData("//A" & vbLf & "//B" & vbLf & "//C", 0, 11, "A" & vbLf & "B" & vbLf & "C")>
+    <InlineData("//a" & vbLf, 1, 3, "a" & vbLf)>
+    <InlineData("/*Foo();" & vbLf & "Baz();*/", 0, 17, "Foo();" & vbLf & "Baz();")>
     <InlineData("//a", 0, 0, "a")>
     <InlineData("//a", 1, 0, "a")>
     <InlineData("x //a", 5, 0, "x a")>
@@ -103,21 +120,44 @@ Public Class EditTests
                End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Presses Enter as the box receives it from the keyboard.
+    ''' </summary>
+    Private Shared Sub PressEnter(Rtb As RichTextBox)
+        For Each Msg In {&H100, &H102}
+            Ui.Raise(Rtb, "WndProc", Message.Create(Rtb.Handle, Msg, New IntPtr(13), IntPtr.Zero))
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Enter carries the line's tabs, and Tab and Shift+Tab indent exactly the selected lines,
+    ''' also after a colouring pass.
+    ''' </summary>
     <Fact>
     Public Sub EnterKeepsTheIndentAndTabIndentsSelectedLines()
         Dim Main = Ui.Main()
         Ui.Run(Sub()
                    Dim Rtb = Main.CurrentEditor
-                   Rtb.Text = vbTab & "A" & vbLf
+                   Rtb.Text = vbTab & vbTab & "A" & vbLf & "B"
                    Rtb.Select(3, 0)
-                   Ui.Raise(Rtb, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
-                   Assert.Equal(vbTab & "A" & vbLf & vbTab, Rtb.Text)
+                   PressEnter(Rtb)
+                   Rtb.SelectedText = "X"
+                   Rtb.Select(Rtb.TextLength, 0)
+                   PressEnter(Rtb)
+                   Assert.Equal(vbTab & vbTab & "A" & vbLf & vbTab & vbTab & "X" & vbLf & "B" & vbLf, Rtb.Text)
                    Rtb.Text = "a" & vbLf & "b"
                    Rtb.SelectAll()
                    Ui.Raise(Rtb, "OnKeyDown", New KeyEventArgs(Keys.Tab))
                    Assert.Equal(vbTab & "a" & vbLf & vbTab & "b", Rtb.Text)
                    Ui.Raise(Rtb, "OnKeyDown", New KeyEventArgs(Keys.Tab Or Keys.Shift))
                    Assert.Equal("a" & vbLf & "b", Rtb.Text)
+                   Rtb.Text = "a" & vbLf & vbTab & "b" & vbLf & "c" & vbLf & vbTab & "d"
+                   Rtb.Select(0, 6)
+               End Sub)
+        Ui.Wait(900)
+        Ui.Run(Sub()
+                   Ui.Raise(Main.CurrentEditor, "OnKeyDown", New KeyEventArgs(Keys.Tab Or Keys.Shift))
+                   Assert.Equal("a" & vbLf & "b" & vbLf & "c" & vbLf & vbTab & "d", Main.CurrentEditor.Text)
                End Sub)
     End Sub
 

@@ -38,20 +38,29 @@ Public Class FileTests
     <Fact>
     Public Sub DroppedFilesOpen()
         Dim Main = Ui.Main()
-        Dim File = IO.Path.Combine(Ui.TempFolder(), "dropped.mellania")
-        IO.File.WriteAllText(File, "")
+        Dim Folder = Ui.TempFolder()
+        Dim Files = {IO.Path.Combine(Folder, "a.mellania"), IO.Path.Combine(Folder, "b.con")}
+        IO.File.WriteAllText(Files(0), "")
+        IO.File.WriteAllText(Files(1), "")
         Ui.Run(Sub()
-                   Dim Data As New DataObject("FileNameW", New String() {File})
-                   Ui.Raise(Main, "OnDragDrop", New DragEventArgs(Data, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
-                   Assert.Equal("dropped.mellania", Main.TCEditor.SelectedTab.Text)
+                   Dim Drop As New DragEventArgs(New DataObject(DataFormats.FileDrop, Files), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.None)
+                   Ui.Raise(Main, "OnDragEnter", Drop)
+                   Assert.Equal(DragDropEffects.Copy, Drop.Effect)
+                   Ui.Raise(Main, "OnDragDrop", Drop)
+                   Assert.Equal({"new 1", "a.mellania", "b.con"}, Tabs(Main))
                End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Save As names the tab; Save All saves a titled tab in place and asks a name for an untitled
+    ''' one in the background, while the title goes on naming the selected tab.
+    ''' </summary>
     <Fact>
     Public Sub ToolbarSaveAsAsksForANameAndSaveAllSavesMarkedTabs()
         Dim Main = Ui.Main()
         Dim Folder = Ui.TempFolder()
         Dim First = IO.Path.Combine(Folder, "first.mellania")
+        Dim Second = IO.Path.Combine(Folder, "second.mellania")
         Ui.Run(Sub()
                    Main.CurrentEditor.SelectedText = "AddMission(""m1"");"
                    Main.TSBSaveAs.PerformClick()
@@ -59,26 +68,51 @@ Public Class FileTests
         Ui.Run(Sub()
                    Assert.Equal("AddMission(""m1"");", IO.File.ReadAllText(First))
                    Assert.Equal("first.mellania", Main.TCEditor.SelectedTab.Text)
+                   Main.TSBNew.PerformClick()
+                   Main.CurrentEditor.SelectedText = "SetMass(1);"
+                   Main.TCEditor.SelectedIndex = 0
                    Main.CurrentEditor.SelectedText = "AddMission(""m2"");"
                    Assert.Equal("*first.mellania", Main.TCEditor.SelectedTab.Text)
                    Assert.StartsWith("*", Main.Text)
-                   ' A titled tab is saved in place: no dialog opens.
                    Main.TSBSaveAll.PerformClick()
+               End Sub, Ui.ChooseFile(Second))
+        Ui.Run(Sub()
                    Assert.Equal("AddMission(""m1"");AddMission(""m2"");", IO.File.ReadAllText(First))
-                   Assert.Equal("first.mellania", Main.TCEditor.SelectedTab.Text)
+                   Assert.Equal("SetMass(1);", IO.File.ReadAllText(Second))
+                   Assert.Equal({"first.mellania", "second.mellania"}, Tabs(Main))
+                   Assert.Equal(First & " - SHAR Script Helper", Main.Text)
                End Sub)
     End Sub
 
+    ''' <summary>
+    ''' The tab menu saves the right-clicked tab and leaves the title to the selected one; a file
+    ''' with CR LF breaks is saved as the editor shows it, with no line break added.
+    ''' </summary>
     <Fact>
     Public Sub TabMenuSaveWritesTheRightClickedTab()
         Dim Main = Ui.Main()
         Dim File = IO.Path.Combine(Ui.TempFolder(), "menu.con")
+        Dim Crlf = IO.Path.Combine(Ui.TempFolder(), "crlf.con")
         Ui.Run(Sub()
                    Main.CurrentEditor.SelectedText = "SetMass(2);"
                    Main.CMS_TCEditor.Tag = Main.TCEditor.SelectedTab
+                   Main.TSBNew.PerformClick()
+                   Main.CurrentEditor.SelectedText = "x"
                    Main.SaveToolStripMenuItem1.PerformClick()
                End Sub, Ui.ChooseFile(File))
         Assert.Equal("SetMass(2);", IO.File.ReadAllText(File))
+        IO.File.WriteAllText(Crlf, "A();" & vbCrLf & "B();" & vbCrLf)
+        Ui.Run(Sub()
+                   Assert.Equal("*new 2 - SHAR Script Helper", Main.Text)
+                   Main.TSBOpen.PerformClick()
+               End Sub, Ui.ChooseFile(Crlf))
+        Ui.Wait(900)
+        Ui.Run(Sub()
+                   Main.CurrentEditor.Select(0, 0)
+                   Main.CurrentEditor.SelectedText = "Z"
+                   Main.TSBSave.PerformClick()
+               End Sub)
+        Assert.Equal("ZA();" & vbLf & "B();" & vbLf, IO.File.ReadAllText(Crlf))
     End Sub
 
     <Fact>

@@ -41,9 +41,9 @@ Public Class FolderTreeTests
                    Dim Car = Root.Nodes(0).Nodes(0)
                    Main.TVFiles.SelectedNode = Car
                    Main.InsertToolStripMenuItem.PerformClick()
-                   Assert.Equal(IO.Path.Combine("art", "car.p3d"), Main.CurrentEditor.Text)
+                   Assert.Equal("art\car.p3d", Main.CurrentEditor.Text)
                    Ui.Raise(Main.TVFiles, "OnNodeMouseDoubleClick", New TreeNodeMouseClickEventArgs(Car, MouseButtons.Left, 2, 0, 0))
-                   Assert.Equal(IO.Path.Combine("art", "car.p3d") & "art\car.p3d", Main.CurrentEditor.Text)
+                   Assert.Equal("art\car.p3dart\car.p3d", Main.CurrentEditor.Text)
                    Assert.Contains(Folder & IO.Path.DirectorySeparatorChar, FrmMain.S.FilepathHelperDirectories)
                    Main.TVFiles.SelectedNode = Root
                    Main.RemoveRootPathToolStripMenuItem.PerformClick()

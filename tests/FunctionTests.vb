@@ -28,15 +28,35 @@ Public Class FunctionTests
         Return Editor
     End Function
 
-    <Fact>
-    Public Sub DoubleClickAsksForParametersAndInsertsTheCall()
+    ''' <summary>
+    ''' Calls inserted in a row each take a line of their own, a block function leaving the cursor
+    ''' on its indented body line, both with the functions as reset and as loaded after a restart.
+    ''' </summary>
+    <Theory>
+    <InlineData(False)>
+    <InlineData(True)>
+    Public Sub DoubleClickAsksForParametersAndInsertsTheCall(Restart As Boolean)
         Dim Main = Ui.Main()
-        Ui.Run(Sub() DoubleClick(Main, Node(Main, "Level Functions", "All Functions", "AddAmbientCharacter")),
-               Ui.Fill(Of FrmCommandParameters)(Sub(F)
-                                                    TypeValue(F, 0, "homer")
-                                                    TypeValue(F, 1, "loc1")
-                                                End Sub, "OK"))
-        Ui.Run(Sub() Assert.Equal("AddAmbientCharacter(""homer"", ""loc1"");", Main.CurrentEditor.Text.TrimEnd()))
+        Ui.Run(Sub()
+                   If Restart Then
+                       FrmMain.S.Save()
+                       FrmMain.S = Settings.Load()
+                       Main.LoadFunctions()
+                   End If
+                   Main.CurrentEditor.Text = vbLf & "// keep"
+                   Main.CurrentEditor.Select(0, 0)
+                   DoubleClick(Main, Node(Main, "Level Functions", "All Functions", "AddAmbientCharacter"))
+               End Sub, Ui.Fill(Of FrmCommandParameters)(Sub(F)
+                                                             TypeValue(F, 0, "homer")
+                                                             TypeValue(F, 1, "loc1")
+                                                         End Sub, "OK"))
+        Ui.Wait(900)
+        Ui.Run(Sub() DoubleClick(Main, Node(Main, "Mission Functions", "All Functions", "AddStage")), Ui.Click("OK"))
+        Ui.Wait(900)
+        Ui.Run(Sub()
+                   DoubleClick(Main, Node(Main, "Mission Functions", "All Functions", "AddStageMusicChange"))
+                   Assert.Equal("AddAmbientCharacter(""homer"", ""loc1"");" & vbLf & "AddStage();" & vbLf & vbTab & "AddStageMusicChange();" & vbLf & vbTab & vbLf & "CloseStage();" & vbLf & "// keep", Main.CurrentEditor.Text)
+               End Sub)
     End Sub
 
     ''' <summary>
@@ -77,10 +97,12 @@ Public Class FunctionTests
         IO.File.WriteAllText(IO.Path.Combine(Templates, "stage.mellania"), "AddStage();" & vbLf & "CloseStage();")
         Ui.Run(Sub()
                    Main.LoadFunctions()
-                   Main.CurrentEditor.Text = vbTab
+                   Main.CurrentEditor.Text = vbTab & vbLf & "keep"
                    Main.CurrentEditor.Select(1, 0)
                    DoubleClick(Main, Node(Main, "Templates", "stage.mellania"))
-                   Assert.StartsWith(vbTab & "AddStage();" & vbLf & vbTab & "CloseStage();", Main.CurrentEditor.Text.Replace(vbCr, ""))
+                   Assert.Equal(vbTab & "AddStage();" & vbLf & vbTab & "CloseStage();" & vbLf & vbTab & vbLf & "keep", Main.CurrentEditor.Text)
+                   ' The cursor stays right after the template.
+                   Assert.Equal(Main.CurrentEditor.TextLength - 5, Main.CurrentEditor.SelectionStart)
                End Sub)
         IO.Directory.Delete(Templates, True)
     End Sub

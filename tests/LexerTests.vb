@@ -42,6 +42,6 @@ Public Class LexerTests
     Public Sub GameLuaIndentsBlocksAndQuotesOnlyText()
         Dim Lua = New MELLANIALexer("SelectMission(""m1"");" & vbLf & "AddStage(1);AddObjective(""goto"", ""-1.5"");" & vbLf & "CloseObjective();CloseStage();" & vbLf & "CloseMission();").BuildGameLua()
         Assert.Equal(String.Join(Environment.NewLine, "Game.SelectMission(""m1"")", vbTab & "Game.AddStage(1)", vbTab & vbTab & "Game.AddObjective(""goto"",-1.5)", vbTab & vbTab & "Game.CloseObjective()", vbTab & "Game.CloseStage()", "Game.CloseMission()"), Lua)
-        Assert.Equal("Game.IsX()" & Environment.NewLine & vbTab & "Game.Foo()" & Environment.NewLine & "Game.EndIf()", New MELLANIALexer("!IsX(){" & vbLf & "Foo();" & vbLf & "}").BuildGameLua())
+        Assert.Equal(String.Join(Environment.NewLine, "Game.IsX()", vbTab & "Game.Foo()", "Game.EndIf()", "Game.Bar()"), New MELLANIALexer("!IsX(){" & vbLf & "Foo();" & vbLf & "}" & vbLf & "Bar();").BuildGameLua())
     End Sub
 End Class
