@@ -391,8 +391,6 @@ Partial Public Class FrmMain
             Dim rtb = CurrentEditor
             rtb.SuspendLayout()
 
-            Dim newSelectionStart = rtb.SelectionStart
-
             Dim sb As New StringBuilder(Func.Prefix)
             If Func.Parameters IsNot Nothing AndAlso Func.Parameters.Count > 0 Then
 
@@ -440,7 +438,7 @@ Partial Public Class FrmMain
             'Insert the text. The box gives the cursor's place after the part before it, as it
             'counts a CR LF as one character on Windows and as two on Mono.
             rtb.SelectedText = sb.ToString
-            newSelectionStart = rtb.SelectionStart
+            Dim newSelectionStart = rtb.SelectionStart
             rtb.SelectedText = AfterCursor
 
             'Set the new selection start and reset the length
