@@ -26,7 +26,7 @@ Public Class DataGridViewDropDownComboBoxColumn
             If value IsNot Nothing Then
                 ' Nothing passes unchecked; a template failing this type test throws
                 ' InvalidCastException.
-                If Not value.[GetType]().IsAssignableFrom(GetType(DataGridViewDropDownComboBoxCell)) Then
+                If Not GetType(DataGridViewDropDownComboBoxCell).IsAssignableFrom(value.[GetType]()) Then
                     Throw New InvalidCastException("Must be a DropDownCell")
                 End If
             End If

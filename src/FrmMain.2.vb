@@ -278,14 +278,15 @@ Partial Public Class FrmMain
             .BackColor = newTextBox.BackColor,
             .MinWidth = 30
         }
-        ' If the file cannot be read, the tab stays a blank "new N" with no path in Tag.
+        ' If the file cannot be read, the error is shown and the tab stays a blank "new N" with no
+        ' path in Tag.
         If Not String.IsNullOrWhiteSpace(filePath) AndAlso File.Exists(filePath) Then
             Try
                 newTextBox.Text = File.ReadAllText(filePath)
                 newTextBox.Tag = filePath
                 Tab.Text = Path.GetFileName(filePath)
-            Catch
-
+            Catch ex As Exception
+                MessageBox.Show("There was an error opening your file:" & Environment.NewLine & ex.ToString, "Error opening", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
         End If
         ' Handlers are attached after the file text is set, so loading the file does not go
@@ -397,6 +398,7 @@ Partial Public Class FrmMain
                 'Get parameters and prompt user
                 Using cmdParams As New FrmCommandParameters(Func)
                     If Not cmdParams.ShowDialog = DialogResult.OK Then
+                        rtb.ResumeLayout()
                         Exit Sub
                     End If
 

@@ -283,7 +283,11 @@ Partial Public Class FrmMain
         If tp.Text.StartsWith("*") Then
             Dim r = MessageBox.Show("""" & tp.Text.Substring(1) & """ isn't saved. Save file?", "Unsaved file", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
             If r = Windows.Forms.DialogResult.Cancel Then Exit Sub
-            If r = Windows.Forms.DialogResult.Yes Then Me.SaveTab(tp)
+            If r = Windows.Forms.DialogResult.Yes Then
+                Me.SaveTab(tp)
+                ' A failed or cancelled save leaves the "*", and the tab stays open.
+                If tp.Text.StartsWith("*") Then Exit Sub
+            End If
         End If
 
         Me.TCEditor.SuspendLayout()

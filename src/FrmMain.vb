@@ -165,9 +165,13 @@ Partial Public Class FrmMain
                         ' Cancel stops the close before S.Save, so nothing is written for this
                         ' attempt. A later close clears the list again and starts over.
                         e.Cancel = True
+                        ' The window goes back to the state it had before closing began.
+                        Me.WindowState = S.WindowState
                         Exit Sub
                     Case DialogResult.Yes
                         SaveTab(tab, False)
+                        ' A failed or cancelled save leaves the "*", and the window stays open.
+                        If tab.Text.StartsWith("*") Then e.Cancel = True : Me.WindowState = S.WindowState : Exit Sub
                 End Select
             End If
             ' Every tab must hold the editor as its first control. This cast has no type check,

@@ -123,6 +123,8 @@ Public Class FunctionManager
                     ' is -1 + 1 = 0, so the new parameter goes to the top. If the third is
                     ' selected (index 2), it lands at 3.
                     Dim insertIndex As Integer = LBParameters.SelectedIndex + 1
+                    ' A missing parameter list starts empty.
+                    If functionList.Item(LBFunctions.SelectedIndex).Parameters Is Nothing Then functionList.Item(LBFunctions.SelectedIndex).Parameters = New List(Of MELLANIAFunction.Parameter)
                     ' The same index goes into both the function's list and the list box, so the
                     ' two stay aligned position for position.
                     functionList.Item(LBFunctions.SelectedIndex).Parameters.Insert(insertIndex, mellaniaFuncParam)
@@ -169,6 +171,8 @@ Public Class FunctionManager
     Private Sub BtnAddCategory_Click(sender As Object, e As EventArgs) Handles BtnAddCategory.Click
         Using newParam As New FrmEditString("Enter a new category name for: " & LBFunctions.SelectedItem.Name, "Add Function Category", "", False)
             If newParam.ShowDialog = DialogResult.OK Then
+                ' A missing category list starts empty.
+                If functionList.Item(LBFunctions.SelectedIndex).Categories Is Nothing Then functionList.Item(LBFunctions.SelectedIndex).Categories = New List(Of String)
                 If String.IsNullOrWhiteSpace(newParam.Value) Then
                     MessageBox.Show("Category name can not be empty.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 ElseIf Not LBFunctions.SelectedItem.Categories.Contains(newParam.Value) Then

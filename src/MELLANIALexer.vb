@@ -111,7 +111,8 @@ Public Class MELLANIALexer
     ''' </summary>
     ''' <returns>Returns true if a comment was skipped.</returns>
     Private Function SkipComment() As Boolean
-        If Character = "/"c Then
+        ' A "/" that starts no comment is left to be read as a token.
+        If Character = "/"c AndAlso TextOffset + 1 < Text.Length AndAlso "/*".Contains(Text(TextOffset + 1)) Then
             Dim CommentStart As Integer = TextOffset
             Advance()
 
@@ -124,9 +125,10 @@ Public Class MELLANIALexer
                 Comments.Add({CommentStart, TextOffset - CommentStart})
                 Return True
             ElseIf Character = "*"c Then
-                ' Multi-line comment
+                ' Multi-line comment. A star that is not followed by "/" is looked at again, as
+                ' it may itself start the end marker.
+                Advance()
                 Do
-                    Advance()
                     If Character = "*"c Then
                         Advance()
                         If Character = "/"c Then
@@ -135,6 +137,8 @@ Public Class MELLANIALexer
                         End If
                     ElseIf Character = Chr(0) Then
                         Exit Do
+                    Else
+                        Advance()
                     End If
                 Loop
 
@@ -181,7 +185,7 @@ Public Class MELLANIALexer
                 Advance()
                 ContentStart = TextOffset
 
-                If Character = ChrW(34) Then
+                If Character = ChrW(34) OrElse Character = "\"c Then
                     Advance()
                     ContentStart = TextOffset
                 End If
@@ -255,6 +259,12 @@ Public Class MELLANIALexer
             If FunctionToken = "}" Then
                 ' Indent close
                 Indent -= 1
+                ' A "}" with no "{" open is reported where it stands.
+                If Indent < 0 Then
+                    Dim Ex As New Exception("Unexpected token ""}"" at position " & TextOffset - 1 & ".")
+                    Ex.Data.Add("Position", TextOffset - 1)
+                    Throw Ex
+                End If
                 Continue Do
             End If
 
@@ -486,9 +496,10 @@ Public Class MELLANIALexer
 
                 Dim [Number] As Double
                 ' Quotes are already stripped, so a quoted "5" is also written as the number 5.
-                If Double.TryParse(CurrentToken, [Number]) Then
+                ' Numbers are read and written with a point, whatever the culture.
+                If Double.TryParse(CurrentToken, Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, [Number]) Then
                     ' Numeric
-                    Result.Append([Number])
+                    Result.Append([Number].ToString(Globalization.CultureInfo.InvariantCulture))
                 Else
                     Result.Append("""")
                     Result.Append(CurrentToken)

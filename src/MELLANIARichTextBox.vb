@@ -193,8 +193,12 @@ Public Class MELLANIARichTextBox
 
                 For i As Integer = 1 To selectedlines
                     If e.Shift Then
+                        ' An empty last line after a final line break has nothing to remove.
+                        If lastchar >= Text.Length Then Exit For
+                        ' The caret goes to every selected line, so the selection below is widened
+                        ' to the last one even when it has no tab.
+                        SelectionStart = lastchar
                         If Text(lastchar) = vbTab Then
-                            SelectionStart = lastchar
                             SelectionLength = 1
                             SelectedText = ""
                         End If

@@ -11,7 +11,7 @@ Public Class UndoManager
     ''' Fires once 500 ms after the last Save call, because each Save restarts it, so a burst of
     ''' typing yields one snapshot.
     ''' </summary>
-    Private WithEvents ChangeTmr As New Timers.Timer(500)
+    Private WithEvents ChangeTmr As New Timers.Timer(500) With {.AutoReset = False}
     Protected Undoing As Boolean = False
     Protected Redoing As Boolean = False
 
@@ -66,6 +66,8 @@ Public Class UndoManager
             rtb.Locked = True
 
             Dim TmpKVP = RedoStack.Pop
+            ' The state left behind goes back on the undo stack, so a later undo returns to it.
+            UndoStack.Push(New KeyValuePair(Of String, Integer)(rtb.Text, rtb.SelectionStart))
             rtb.Text = TmpKVP.Key
             rtb.SelectionStart = TmpKVP.Value
             rtb.SelectionLength = 0

@@ -33,8 +33,8 @@ Public Class XMLSettings
         Dim Dir As String = Path.GetDirectoryName(SavePath)
         If Not String.IsNullOrEmpty(Dir) AndAlso Not Directory.Exists(Dir) Then Directory.CreateDirectory(Dir)
 
-        If File.Exists(SavePath) Then File.Delete(SavePath)
         Try
+            If File.Exists(SavePath) Then File.Delete(SavePath)
             Dim Writer As New XmlSerializer(GetType(T))
             Using File As New StreamWriter(SavePath)
                 Writer.Serialize(File, s)

@@ -8,8 +8,14 @@ Public Class EditTests
         Ui.Run(Sub() Main.CurrentEditor.SelectedText = "A")
         Ui.Wait(800)
         Ui.Run(Sub() Main.CurrentEditor.SelectedText = "B")
-        Ui.Wait(800)
+        Ui.Wait(1300)
         Ui.Run(Sub()
+                   ' One snapshot a pause: the blank start, "A" and "AB".
+                   Assert.Equal(3, CType(GetType(UndoManager).GetField("UndoStack", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Main.TCEditor.SelectedTab.Tag), ICollection).Count)
+                   Main.TSBUndo.PerformClick()
+                   Assert.Equal("A", Main.CurrentEditor.Text)
+                   Main.TSBRedo.PerformClick()
+                   Assert.Equal("AB", Main.CurrentEditor.Text)
                    Main.TSBUndo.PerformClick()
                    Assert.Equal("A", Main.CurrentEditor.Text)
                    Ui.Raise(Main, "OnKeyDown", New KeyEventArgs(Keys.Control Or Keys.Z))
@@ -151,6 +157,11 @@ Public Class EditTests
                    Assert.Equal(vbTab & "a" & vbLf & vbTab & "b", Rtb.Text)
                    Ui.Raise(Rtb, "OnKeyDown", New KeyEventArgs(Keys.Tab Or Keys.Shift))
                    Assert.Equal("a" & vbLf & "b", Rtb.Text)
+                   ' A selection up to the end of a text that ends with a line break.
+                   Rtb.Text = "a" & vbLf & vbTab & "b" & vbLf
+                   Rtb.Select(0, Rtb.TextLength)
+                   Ui.Raise(Rtb, "OnKeyDown", New KeyEventArgs(Keys.Tab Or Keys.Shift))
+                   Assert.Equal("a" & vbLf & "b" & vbLf, Rtb.Text)
                    Rtb.Text = "a" & vbLf & vbTab & "b" & vbLf & "c" & vbLf & vbTab & "d"
                    Rtb.Select(0, 6)
                End Sub)

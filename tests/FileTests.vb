@@ -123,6 +123,8 @@ Public Class FileTests
                    Main.TSBClose.PerformClick()
                End Sub, Ui.Click("Cancel"))
         Assert.Contains("""new 1"" isn't saved. Save file?", Ui.Seen(0))
+        ' A save that is asked for and then cancelled keeps the tab.
+        Ui.Run(Sub() Main.TSBClose.PerformClick(), Ui.Click("Yes"), Ui.Click("Cancel"))
         Ui.Run(Sub()
                    Assert.Equal({"*new 1"}, Tabs(Main))
                    Main.TSBNew.PerformClick()

@@ -119,7 +119,8 @@ Public Class FunctionTests
     End Sub
 
     ''' <summary>
-    ''' Manage Functions edits the lists in place and reloads the toolbox; an empty name is refused.
+    ''' Manage Functions edits the lists in place, also a function's missing parameter and category
+    ''' lists, and reloads the toolbox; an empty name is refused.
     ''' </summary>
     <Fact>
     Public Sub ManageFunctionsRenamesAddsParametersAndCategories()
@@ -127,26 +128,29 @@ Public Class FunctionTests
         Dim Manager As FunctionManager = Nothing
         Ui.Run(Sub()
                    FrmMain.S.ResetFunctions()
+                   Dim AddMission = FrmMain.S.LevelFunctions.Find(Function(x) x.Name = "AddMission")
+                   AddMission.Parameters = Nothing
+                   AddMission.Categories = Nothing
                    Main.ManageFunctionsToolStripMenuItem.PerformClick()
                    Manager = Ui.Find(Of FunctionManager)(Global.SHARScriptHelper.My.MyProject.Forms.FrmFunctions.TPLevel)
-                   Manager.LBFunctions.SelectedIndex = FrmMain.S.LevelFunctions.FindIndex(Function(x) x.Name = "AddMission")
+                   Manager.LBFunctions.SelectedItem = AddMission
                    Manager.BtnEditName.PerformClick()
                End Sub, Ui.Fill(Of FrmEditString)(Sub(F) F.TxtValue.Text = " ", "OK"), Ui.Click("OK"))
         Assert.Contains("Function name can not be empty.", Ui.Seen(1))
         Ui.Run(Sub()
-                   Manager.BtnEditName.PerformClick()
                    Manager.BtnAddParameter.PerformClick()
                    Manager.BtnAddCategory.PerformClick()
-               End Sub, Ui.Fill(Of FrmEditString)(Sub(F) F.TxtValue.Text = "AddMissionX", "OK"),
-                        Ui.Fill(Of FrmEditParameter)(Sub(F)
+                   Manager.BtnEditName.PerformClick()
+               End Sub, Ui.Fill(Of FrmEditParameter)(Sub(F)
                                                          F.TxtName.Text = "Extra"
                                                          F.BtnAddSuggestedValue.PerformClick()
                                                      End Sub, "OK"),
                         Ui.Fill(Of FrmEditString)(Sub(F) F.TxtValue.Text = "v1", "OK"),
-                        Ui.Fill(Of FrmEditString)(Sub(F) F.TxtValue.Text = "Mine", "OK"))
+                        Ui.Fill(Of FrmEditString)(Sub(F) F.TxtValue.Text = "Mine", "OK"),
+                        Ui.Fill(Of FrmEditString)(Sub(F) F.TxtValue.Text = "AddMissionX", "OK"))
         Ui.Run(Sub()
                    Dim Func = FrmMain.S.LevelFunctions.Single(Function(x) x.Name = "AddMissionX")
-                   Assert.Equal("Extra | Not required | {v1}", Func.Parameters(0).ToString)
+                   Assert.Equal("Extra | Not required | {v1}", Func.Parameters.Single.ToString)
                    Assert.NotNull(Node(Main, "Level Functions", "Mine", "AddMissionX"))
                    Global.SHARScriptHelper.My.MyProject.Forms.FrmFunctions.Close()
                End Sub)

@@ -8,6 +8,8 @@ Public Class LexerTests
         Assert.Equal({"AddMission", "IsX", "Foo"}, Calls.Select(Function(x) x.Name))
         Assert.Equal({10, 23, 38}, Calls.Select(Function(x) x.Position))
         Assert.Equal({"1", "b"}, Calls(2).Arguments)
+        ' A comment may end with more than one star.
+        Assert.Equal({"Foo"}, New MELLANIALexer("/* c **/ Foo();").Validate().Select(Function(x) x.Name))
     End Sub
 
     ''' <summary>
@@ -20,6 +22,7 @@ Public Class LexerTests
     <InlineData("AddStage(){", "Expected token ""}"", but got ""<EOF>"".", 11)>
     <InlineData("!IsX();", "! token found, but function not conditional at position 8.", 6)>
     <InlineData("AddMission(""m1""", "Expected token, but got ""<EOF>"".", -1)>
+    <InlineData("Foo();}", "Unexpected token ""}"" at position 6.", 6)>
     Public Sub ValidateReportsTheFaultAndItsPosition(Text As String, Message As String, Position As Integer)
         Dim Fault = Assert.ThrowsAny(Of Exception)(Sub() Call New MELLANIALexer(Text).Validate())
         Assert.Equal(Message, Fault.Message)
@@ -43,5 +46,13 @@ Public Class LexerTests
         Dim Lua = New MELLANIALexer("SelectMission(""m1"");" & vbLf & "AddStage(1);AddObjective(""goto"", ""-1.5"");" & vbLf & "CloseObjective();CloseStage();" & vbLf & "CloseMission();").BuildGameLua()
         Assert.Equal(String.Join(Environment.NewLine, "Game.SelectMission(""m1"")", vbTab & "Game.AddStage(1)", vbTab & vbTab & "Game.AddObjective(""goto"",-1.5)", vbTab & vbTab & "Game.CloseObjective()", vbTab & "Game.CloseStage()", "Game.CloseMission()"), Lua)
         Assert.Equal(String.Join(Environment.NewLine, "Game.IsX()", vbTab & "Game.Foo()", "Game.EndIf()", "Game.Bar()"), New MELLANIALexer("!IsX(){" & vbLf & "Foo();" & vbLf & "}" & vbLf & "Bar();").BuildGameLua())
+        ' Numbers keep their point whatever the culture.
+        Dim Culture = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            Assert.Equal("Game.SetMass(1.5)", New MELLANIALexer("SetMass(1.5);").BuildGameLua())
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = Culture
+        End Try
     End Sub
 End Class

@@ -14,6 +14,8 @@ Public Class SettingsTests
                    Saved.FilepathHelperDirectories.AddRange({"/b/", "/a/"})
                    Saved.MissionFunctions.Add(New MELLANIAFunction("F", {New MELLANIAFunction.Parameter("P", True, {"v"})}, {"C"}, "F({params});" & vbCrLf & "G();", "H();" & vbLf & "I();"))
                    Assert.True(Saved.Save())
+                   ' A file that can't be replaced gives False when errors are not thrown.
+                   Assert.False(XMLSettings.Save(Saved, "/proc/version", False))
                    Dim Loaded = Settings.Load()
                    Assert.Equal(New Point(10, 20), Loaded.Location)
                    Assert.Equal(New Size(500, 400), Loaded.Size)
