@@ -13,7 +13,7 @@ Public Class FrmEditParameter
         If Parameter.SuggestedValues IsNot Nothing Then LBSuggestedValues.Items.AddRange(Parameter.SuggestedValues.ToArray)
     End Sub
 
-    Public ReadOnly Property FunctionName As String
+    Public ReadOnly Property ParameterName As String
         Get
             Return TxtName.Text
         End Get

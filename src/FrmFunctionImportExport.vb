@@ -110,21 +110,21 @@ Public Class FrmFunctionImportExport
                 Try
                     ' Each category goes into its own list, so an import of this file puts
                     ' functions back under the same four headings.
-                    Dim newFC As New FunctionImport
-                    For Each mfkf As MELLANIAFunction In selectedLevel
-                        newFC.LevelFunctions.Add(mfkf)
+                    Dim exportFunctions As New FunctionImport
+                    For Each func As MELLANIAFunction In selectedLevel
+                        exportFunctions.LevelFunctions.Add(func)
                     Next
-                    For Each mfkf As MELLANIAFunction In selectedMission
-                        newFC.MissionFunctions.Add(mfkf)
+                    For Each func As MELLANIAFunction In selectedMission
+                        exportFunctions.MissionFunctions.Add(func)
                     Next
-                    For Each mfkf As MELLANIAFunction In selectedRewards
-                        newFC.RewardsFunctions.Add(mfkf)
+                    For Each func As MELLANIAFunction In selectedRewards
+                        exportFunctions.RewardsFunctions.Add(func)
                     Next
-                    For Each mfkf As MELLANIAFunction In selectedCON
-                        newFC.CONFunctions.Add(mfkf)
+                    For Each func As MELLANIAFunction In selectedCON
+                        exportFunctions.CONFunctions.Add(func)
                     Next
 
-                    newFC.Save(sfdFunctions.FileName)
+                    exportFunctions.Save(sfdFunctions.FileName)
 
                     MessageBox.Show("Functions successfully exported.", "Function export", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     ' The dialog closes only after a successful save. On an error it stays open so
@@ -151,39 +151,39 @@ Public Class FrmFunctionImportExport
         ' Nothing is changed until the user confirms. Answering No leaves the dialog open with its
         ' ticks kept.
         If MessageBox.Show("Are you sure you want to overwrite any existing functions with matching names?" + Environment.NewLine + "This action is irreversible.", "Are you sure?", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
-            For Each mfkf As MELLANIAFunction In selectedLevel
+            For Each func As MELLANIAFunction In selectedLevel
                 ' FindIndex returns only the first name match, so only that entry is replaced. A
                 ' checked item with no match is appended, so this mode adds new functions as well
                 ' as overwriting.
-                Dim findIdx As Integer = FrmMain.S.LevelFunctions.FindIndex(Function(x) x.Name = mfkf.Name)
+                Dim findIdx As Integer = FrmMain.S.LevelFunctions.FindIndex(Function(x) x.Name = func.Name)
                 If findIdx >= 0 Then
-                    FrmMain.S.LevelFunctions(findIdx) = mfkf
+                    FrmMain.S.LevelFunctions(findIdx) = func
                 Else
-                    FrmMain.S.LevelFunctions.Add(mfkf)
+                    FrmMain.S.LevelFunctions.Add(func)
                 End If
             Next
-            For Each mfkf As MELLANIAFunction In selectedMission
-                Dim findIdx As Integer = FrmMain.S.MissionFunctions.FindIndex(Function(x) x.Name = mfkf.Name)
+            For Each func As MELLANIAFunction In selectedMission
+                Dim findIdx As Integer = FrmMain.S.MissionFunctions.FindIndex(Function(x) x.Name = func.Name)
                 If findIdx >= 0 Then
-                    FrmMain.S.MissionFunctions(findIdx) = mfkf
+                    FrmMain.S.MissionFunctions(findIdx) = func
                 Else
-                    FrmMain.S.MissionFunctions.Add(mfkf)
+                    FrmMain.S.MissionFunctions.Add(func)
                 End If
             Next
-            For Each mfkf As MELLANIAFunction In selectedRewards
-                Dim findIdx As Integer = FrmMain.S.RewardsFunctions.FindIndex(Function(x) x.Name = mfkf.Name)
+            For Each func As MELLANIAFunction In selectedRewards
+                Dim findIdx As Integer = FrmMain.S.RewardsFunctions.FindIndex(Function(x) x.Name = func.Name)
                 If findIdx >= 0 Then
-                    FrmMain.S.RewardsFunctions(findIdx) = mfkf
+                    FrmMain.S.RewardsFunctions(findIdx) = func
                 Else
-                    FrmMain.S.RewardsFunctions.Add(mfkf)
+                    FrmMain.S.RewardsFunctions.Add(func)
                 End If
             Next
-            For Each mfkf As MELLANIAFunction In selectedCON
-                Dim findIdx As Integer = FrmMain.S.CONFunctions.FindIndex(Function(x) x.Name = mfkf.Name)
+            For Each func As MELLANIAFunction In selectedCON
+                Dim findIdx As Integer = FrmMain.S.CONFunctions.FindIndex(Function(x) x.Name = func.Name)
                 If findIdx >= 0 Then
-                    FrmMain.S.CONFunctions(findIdx) = mfkf
+                    FrmMain.S.CONFunctions(findIdx) = func
                 Else
-                    FrmMain.S.CONFunctions.Add(mfkf)
+                    FrmMain.S.CONFunctions.Add(func)
                 End If
             Next
 
@@ -209,30 +209,30 @@ Public Class FrmFunctionImportExport
         End If
 
         Dim importCount As Integer = 0
-        For Each mfkf As MELLANIAFunction In selectedLevel
+        For Each func As MELLANIAFunction In selectedLevel
             ' Each Add happens inside the loop, so a second checked item with a name just added is
             ' also skipped, not added twice.
-            If FrmMain.S.LevelFunctions.FindIndex(Function(x) x.Name = mfkf.Name) = -1 Then
+            If FrmMain.S.LevelFunctions.FindIndex(Function(x) x.Name = func.Name) = -1 Then
                 importCount += 1
-                FrmMain.S.LevelFunctions.Add(mfkf)
+                FrmMain.S.LevelFunctions.Add(func)
             End If
         Next
-        For Each mfkf As MELLANIAFunction In selectedMission
-            If FrmMain.S.MissionFunctions.FindIndex(Function(x) x.Name = mfkf.Name) = -1 Then
+        For Each func As MELLANIAFunction In selectedMission
+            If FrmMain.S.MissionFunctions.FindIndex(Function(x) x.Name = func.Name) = -1 Then
                 importCount += 1
-                FrmMain.S.MissionFunctions.Add(mfkf)
+                FrmMain.S.MissionFunctions.Add(func)
             End If
         Next
-        For Each mfkf As MELLANIAFunction In selectedRewards
-            If FrmMain.S.RewardsFunctions.FindIndex(Function(x) x.Name = mfkf.Name) = -1 Then
+        For Each func As MELLANIAFunction In selectedRewards
+            If FrmMain.S.RewardsFunctions.FindIndex(Function(x) x.Name = func.Name) = -1 Then
                 importCount += 1
-                FrmMain.S.RewardsFunctions.Add(mfkf)
+                FrmMain.S.RewardsFunctions.Add(func)
             End If
         Next
-        For Each mfkf As MELLANIAFunction In selectedCON
-            If FrmMain.S.CONFunctions.FindIndex(Function(x) x.Name = mfkf.Name) = -1 Then
+        For Each func As MELLANIAFunction In selectedCON
+            If FrmMain.S.CONFunctions.FindIndex(Function(x) x.Name = func.Name) = -1 Then
                 importCount += 1
-                FrmMain.S.CONFunctions.Add(mfkf)
+                FrmMain.S.CONFunctions.Add(func)
             End If
         Next
 

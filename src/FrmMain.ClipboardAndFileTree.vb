@@ -248,9 +248,9 @@ Partial Public Class FrmMain
             If _
 ofd.ShowDialog = DialogResult.OK Then
                 Try
-                    Dim functions_object = FunctionImport.Load(ofd.FileName)
-                    Using efe As New FrmFunctionImportExport(functions_object)
-                        efe.ShowDialog()
+                    Dim importedFunctions = FunctionImport.Load(ofd.FileName)
+                    Using importExport As New FrmFunctionImportExport(importedFunctions)
+                        importExport.ShowDialog()
                     End Using
                 Catch ex As Exception
                     ' Shows the full exception text, including the stack trace.
@@ -265,8 +265,8 @@ ofd.ShowDialog = DialogResult.OK Then
 
     Private Sub ExportFunctionsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ExportFunctionsToolStripMenuItem.Click
         ' Opened without loaded functions, so the dialog works in export mode.
-        Using efe As New FrmFunctionImportExport
-            efe.ShowDialog()
+        Using importExport As New FrmFunctionImportExport
+            importExport.ShowDialog()
         End Using
     End Sub
 

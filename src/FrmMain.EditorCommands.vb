@@ -238,7 +238,7 @@ Partial Public Class FrmMain
 
         Return False
     End Function
-    Private Sub VerifyScriptToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ValidateScriptToolStripMenuItem.Click, TSBValidate.Click
+    Private Sub ValidateScriptToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ValidateScriptToolStripMenuItem.Click, TSBValidate.Click
         Me.ValidateTab()
     End Sub
     Private Sub ValidateScriptsInDirectoryToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ValidateScriptsInDirectoryToolStripMenuItem.Click
@@ -324,7 +324,7 @@ Partial Public Class FrmMain
     End Sub
 #End Region
 
-#Region "GL"
+#Region "Reset Functions"
     Private Sub ResetFunctionsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ResetFunctionsToolStripMenuItem.Click
         If MessageBox.Show("Are you sure you want to reset the function list to default?" & Environment.NewLine & "This action is irreversible.", "Reset Functions", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.Yes Then
             S.ResetFunctions()

@@ -24,7 +24,7 @@ Partial Class FunctionManager
     Private Sub InitializeComponent()
         Me.GBFunctions = New System.Windows.Forms.GroupBox()
         Me.LBFunctions = New System.Windows.Forms.ListBox()
-        Me.GPDetails = New System.Windows.Forms.GroupBox()
+        Me.GBDetails = New System.Windows.Forms.GroupBox()
         Me.LblNameValue = New System.Windows.Forms.Label()
         Me.LblName = New System.Windows.Forms.Label()
         Me.LblPrefixValue = New System.Windows.Forms.Label()
@@ -45,7 +45,7 @@ Partial Class FunctionManager
         Me.BtnEditCategory = New System.Windows.Forms.Button()
         Me.BtnAddCategory = New System.Windows.Forms.Button()
         Me.GBFunctions.SuspendLayout()
-        Me.GPDetails.SuspendLayout()
+        Me.GBDetails.SuspendLayout()
         Me.SuspendLayout()
         '
         'GBFunctions
@@ -69,34 +69,34 @@ Partial Class FunctionManager
         Me.LBFunctions.Size = New System.Drawing.Size(251, 395)
         Me.LBFunctions.TabIndex = 0
         '
-        'GPDetails
+        'GBDetails
         '
-        Me.GPDetails.Controls.Add(Me.BtnRemoveCategory)
-        Me.GPDetails.Controls.Add(Me.BtnEditCategory)
-        Me.GPDetails.Controls.Add(Me.BtnAddCategory)
-        Me.GPDetails.Controls.Add(Me.BtnRemoveParameter)
-        Me.GPDetails.Controls.Add(Me.BtnEditParameter)
-        Me.GPDetails.Controls.Add(Me.BtnAddParameter)
-        Me.GPDetails.Controls.Add(Me.LBCategories)
-        Me.GPDetails.Controls.Add(Me.LblCategories)
-        Me.GPDetails.Controls.Add(Me.LBParameters)
-        Me.GPDetails.Controls.Add(Me.LblParameters)
-        Me.GPDetails.Controls.Add(Me.LblSuffixValue)
-        Me.GPDetails.Controls.Add(Me.BtnEditSuffix)
-        Me.GPDetails.Controls.Add(Me.LblSuffix)
-        Me.GPDetails.Controls.Add(Me.LblPrefixValue)
-        Me.GPDetails.Controls.Add(Me.BtnEditPrefix)
-        Me.GPDetails.Controls.Add(Me.LblPrefix)
-        Me.GPDetails.Controls.Add(Me.LblNameValue)
-        Me.GPDetails.Controls.Add(Me.BtnEditName)
-        Me.GPDetails.Controls.Add(Me.LblName)
-        Me.GPDetails.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.GPDetails.Location = New System.Drawing.Point(260, 3)
-        Me.GPDetails.Name = "GPDetails"
-        Me.GPDetails.Size = New System.Drawing.Size(527, 414)
-        Me.GPDetails.TabIndex = 1
-        Me.GPDetails.TabStop = False
-        Me.GPDetails.Text = "Function Details"
+        Me.GBDetails.Controls.Add(Me.BtnRemoveCategory)
+        Me.GBDetails.Controls.Add(Me.BtnEditCategory)
+        Me.GBDetails.Controls.Add(Me.BtnAddCategory)
+        Me.GBDetails.Controls.Add(Me.BtnRemoveParameter)
+        Me.GBDetails.Controls.Add(Me.BtnEditParameter)
+        Me.GBDetails.Controls.Add(Me.BtnAddParameter)
+        Me.GBDetails.Controls.Add(Me.LBCategories)
+        Me.GBDetails.Controls.Add(Me.LblCategories)
+        Me.GBDetails.Controls.Add(Me.LBParameters)
+        Me.GBDetails.Controls.Add(Me.LblParameters)
+        Me.GBDetails.Controls.Add(Me.LblSuffixValue)
+        Me.GBDetails.Controls.Add(Me.BtnEditSuffix)
+        Me.GBDetails.Controls.Add(Me.LblSuffix)
+        Me.GBDetails.Controls.Add(Me.LblPrefixValue)
+        Me.GBDetails.Controls.Add(Me.BtnEditPrefix)
+        Me.GBDetails.Controls.Add(Me.LblPrefix)
+        Me.GBDetails.Controls.Add(Me.LblNameValue)
+        Me.GBDetails.Controls.Add(Me.BtnEditName)
+        Me.GBDetails.Controls.Add(Me.LblName)
+        Me.GBDetails.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.GBDetails.Location = New System.Drawing.Point(260, 3)
+        Me.GBDetails.Name = "GBDetails"
+        Me.GBDetails.Size = New System.Drawing.Size(527, 414)
+        Me.GBDetails.TabIndex = 1
+        Me.GBDetails.TabStop = False
+        Me.GBDetails.Text = "Function Details"
         '
         'LblNameValue
         '
@@ -291,22 +291,22 @@ Partial Class FunctionManager
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.Color.White
-        Me.Controls.Add(Me.GPDetails)
+        Me.Controls.Add(Me.GBDetails)
         Me.Controls.Add(Me.GBFunctions)
         Me.Margin = New System.Windows.Forms.Padding(0)
         Me.Name = "FunctionManager"
         Me.Padding = New System.Windows.Forms.Padding(3)
         Me.Size = New System.Drawing.Size(790, 420)
         Me.GBFunctions.ResumeLayout(False)
-        Me.GPDetails.ResumeLayout(False)
-        Me.GPDetails.PerformLayout()
+        Me.GBDetails.ResumeLayout(False)
+        Me.GBDetails.PerformLayout()
         Me.ResumeLayout(False)
 
     End Sub
 
     Friend WithEvents GBFunctions As GroupBox
     Friend WithEvents LBFunctions As ListBox
-    Friend WithEvents GPDetails As GroupBox
+    Friend WithEvents GBDetails As GroupBox
     Friend WithEvents LblName As Label
     Friend WithEvents BtnEditName As Button
     Friend WithEvents LblNameValue As Label

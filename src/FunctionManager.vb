@@ -115,10 +115,10 @@ Public Class FunctionManager
     Private Sub BtnAddParameter_Click(sender As Object, e As EventArgs) Handles BtnAddParameter.Click
         Using newParam As New FrmEditParameter()
             If newParam.ShowDialog() = DialogResult.OK Then
-                If String.IsNullOrWhiteSpace(newParam.FunctionName) Then
+                If String.IsNullOrWhiteSpace(newParam.ParameterName) Then
                     MessageBox.Show("Parameter name can not be empty.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Else
-                    Dim mellaniaFuncParam As New MELLANIAFunction.Parameter(newParam.FunctionName, newParam.Required, newParam.SuggestedValues)
+                    Dim mellaniaFuncParam As New MELLANIAFunction.Parameter(newParam.ParameterName, newParam.Required, newParam.SuggestedValues)
                     ' Inserts just below the selected parameter. With nothing selected the index
                     ' is -1 + 1 = 0, so the new parameter goes to the top. If the third is
                     ' selected (index 2), it lands at 3.
@@ -136,22 +136,22 @@ Public Class FunctionManager
     End Sub
 
     Private Sub BtnEditParameter_Click(sender As Object, e As EventArgs) Handles BtnEditParameter.Click
-        Dim insertIndex As Integer = LBParameters.SelectedIndex
-        If insertIndex >= 0 Then
+        Dim editIndex As Integer = LBParameters.SelectedIndex
+        If editIndex >= 0 Then
             Using editParam As New FrmEditParameter(LBParameters.SelectedItem)
                 If editParam.ShowDialog = DialogResult.OK Then
-                    If String.IsNullOrWhiteSpace(editParam.FunctionName) Then
+                    If String.IsNullOrWhiteSpace(editParam.ParameterName) Then
                         MessageBox.Show("Parameter name can not be empty.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Else
                         ' The parameter is replaced, not changed in place. It is removed and a new
                         ' one is inserted at the same index in both lists, so its position is
                         ' kept.
-                        functionList.Item(LBFunctions.SelectedIndex).Parameters.RemoveAt(insertIndex)
-                        LBParameters.Items.RemoveAt(insertIndex)
-                        Dim mellaniaFuncParam As New MELLANIAFunction.Parameter(editParam.FunctionName, editParam.Required, editParam.SuggestedValues)
-                        functionList.Item(LBFunctions.SelectedIndex).Parameters.Insert(insertIndex, mellaniaFuncParam)
-                        LBParameters.Items.Insert(insertIndex, mellaniaFuncParam)
-                        LBParameters.SelectedIndex = insertIndex
+                        functionList.Item(LBFunctions.SelectedIndex).Parameters.RemoveAt(editIndex)
+                        LBParameters.Items.RemoveAt(editIndex)
+                        Dim mellaniaFuncParam As New MELLANIAFunction.Parameter(editParam.ParameterName, editParam.Required, editParam.SuggestedValues)
+                        functionList.Item(LBFunctions.SelectedIndex).Parameters.Insert(editIndex, mellaniaFuncParam)
+                        LBParameters.Items.Insert(editIndex, mellaniaFuncParam)
+                        LBParameters.SelectedIndex = editIndex
                     End If
                 End If
             End Using
@@ -169,18 +169,18 @@ Public Class FunctionManager
     End Sub
 
     Private Sub BtnAddCategory_Click(sender As Object, e As EventArgs) Handles BtnAddCategory.Click
-        Using newParam As New FrmEditString("Enter a new category name for: " & LBFunctions.SelectedItem.Name, "Add Function Category", "", False)
-            If newParam.ShowDialog = DialogResult.OK Then
+        Using categoryPrompt As New FrmEditString("Enter a new category name for: " & LBFunctions.SelectedItem.Name, "Add Function Category", "", False)
+            If categoryPrompt.ShowDialog = DialogResult.OK Then
                 ' A missing category list starts empty.
                 If functionList.Item(LBFunctions.SelectedIndex).Categories Is Nothing Then functionList.Item(LBFunctions.SelectedIndex).Categories = New List(Of String)
-                If String.IsNullOrWhiteSpace(newParam.Value) Then
+                If String.IsNullOrWhiteSpace(categoryPrompt.Value) Then
                     MessageBox.Show("Category name can not be empty.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                ElseIf Not LBFunctions.SelectedItem.Categories.Contains(newParam.Value) Then
-                    functionList.Item(LBFunctions.SelectedIndex).Categories.Add(newParam.Value)
+                ElseIf Not LBFunctions.SelectedItem.Categories.Contains(categoryPrompt.Value) Then
+                    functionList.Item(LBFunctions.SelectedIndex).Categories.Add(categoryPrompt.Value)
                     LBCategories.Focus()
                     ' Items.Add appends and returns the new index, which matches the position
                     ' Categories.Add just used.
-                    LBCategories.SelectedIndex = LBCategories.Items.Add(newParam.Value)
+                    LBCategories.SelectedIndex = LBCategories.Items.Add(categoryPrompt.Value)
                     FrmMain.LoadFunctions()
                 End If
             End If
@@ -189,15 +189,15 @@ Public Class FunctionManager
     Private Sub BtnEditCategory_Click(sender As Object, e As EventArgs) Handles BtnEditCategory.Click
         Dim editIndex As Integer = LBCategories.SelectedIndex
         If editIndex >= 0 Then
-            Using newParam As New FrmEditString("Enter a replacement category name for: " & LBFunctions.SelectedItem.Name, "Replace Function Category", LBCategories.SelectedItem, False)
-                If newParam.ShowDialog = DialogResult.OK Then
-                    If String.IsNullOrWhiteSpace(newParam.Value) Then
+            Using categoryPrompt As New FrmEditString("Enter a replacement category name for: " & LBFunctions.SelectedItem.Name, "Replace Function Category", LBCategories.SelectedItem, False)
+                If categoryPrompt.ShowDialog = DialogResult.OK Then
+                    If String.IsNullOrWhiteSpace(categoryPrompt.Value) Then
                         MessageBox.Show("Category name can not be empty.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                    ElseIf LBFunctions.SelectedItem.Categories.Contains(newParam.Value) Then
+                    ElseIf LBFunctions.SelectedItem.Categories.Contains(categoryPrompt.Value) Then
                         MessageBox.Show("Category name already exists.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Else
-                        functionList.Item(LBFunctions.SelectedIndex).Categories(editIndex) = newParam.Value
-                        LBCategories.Items(editIndex) = newParam.Value
+                        functionList.Item(LBFunctions.SelectedIndex).Categories(editIndex) = categoryPrompt.Value
+                        LBCategories.Items(editIndex) = categoryPrompt.Value
                         LBCategories.Focus()
                         FrmMain.LoadFunctions()
                     End If
@@ -247,7 +247,7 @@ Public Class FunctionManager
     ''' <summary>
     ''' Double-clicking a category edits it, the same way as for parameters.
     ''' </summary>
-    Private Sub LBCategories_KeyDown_MouseDoubleClick(sender As Object, e As MouseEventArgs) Handles LBCategories.MouseDoubleClick
+    Private Sub LBCategories_MouseDoubleClick(sender As Object, e As MouseEventArgs) Handles LBCategories.MouseDoubleClick
         BtnEditCategory.PerformClick()
     End Sub
     Private Sub LBCategories_KeyDown(sender As Object, e As KeyEventArgs) Handles LBCategories.KeyDown

@@ -151,7 +151,7 @@ Public Class MELLANIARichTextBox
         Return indent
     End Function
 
-    Private Sub TextChangedTmr_Elapsed(sender As Object, e As Timers.ElapsedEventArgs) Handles TextChangeTmr.Elapsed
+    Private Sub TextChangeTmr_Elapsed(sender As Object, e As Timers.ElapsedEventArgs) Handles TextChangeTmr.Elapsed
         ' Stopped so that Elapsed fires once per pause. BeginInvoke moves the work to the UI
         ' thread without blocking the timer thread.
         TextChangeTmr.Stop()

@@ -130,7 +130,7 @@ Public Class Settings
 	Public Property FilepathHelperDirectories() As New List(Of String)
 #End Region
 
-#Region "Bilingual"
+#Region "Functions"
 	''' <summary>
 	''' The functions in the level scripts
 	''' </summary>
