@@ -1,8 +1,6 @@
 Partial Public Class FrmMain
     Inherits System.Windows.Forms.Form
 
-    'Required by the Windows Form Designer
-
     Private Sub CopyToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CopyToolStripMenuItem.Click, CopyToolStripMenuItem1.Click, TSBCopy.Click
         With CurrentEditor
             If (.SelectionLength > 0) Then
@@ -245,8 +243,7 @@ Partial Public Class FrmMain
             .Multiselect = False,
             .Title = "Choose XML Functions file to import"
         }
-            If _
-ofd.ShowDialog = DialogResult.OK Then
+            If ofd.ShowDialog = DialogResult.OK Then
                 Try
                     Dim importedFunctions = FunctionImport.Load(ofd.FileName)
                     Using importExport As New FrmFunctionImportExport(importedFunctions)

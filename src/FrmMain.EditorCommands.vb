@@ -115,7 +115,6 @@ Partial Public Class FrmMain
         ' For example, tab "*a.mellania" with Tag "mods\a.mellania" gives "*mods\a.mellania - SHAR Script
         ' Helper". An untitled tab uses its caption without the "*".
         Me.Text = If(tpt.StartsWith("*"), "*", "") & If(String.IsNullOrWhiteSpace(c.Tag), tpt.Replace("*", ""), c.Tag) & " - SHAR Script Helper"
-        c = Nothing
 
         StatusLabel()
     End Sub
@@ -225,7 +224,6 @@ Partial Public Class FrmMain
     ''' </summary>
     Private Function ValidateTab(Optional ShowSuccess As Boolean = True) As Boolean
         With CurrentEditor
-            Dim Lexer As New MELLANIALexer(.Text)
             Try
                 Me.ValidateScript(.Parent.Text, .Text, ShowSuccess)
                 Return True

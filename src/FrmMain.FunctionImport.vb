@@ -1,5 +1,3 @@
-Imports Standard
-
 Partial Public Class FrmMain
     Inherits System.Windows.Forms.Form
 

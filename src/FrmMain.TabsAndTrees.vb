@@ -241,7 +241,6 @@ Partial Public Class FrmMain
                     rtb.Focus()
                     Exit Sub
                 End If
-                rtb = Nothing
             Next
         End If
 
@@ -367,7 +366,6 @@ Partial Public Class FrmMain
                 CopyToolStripMenuItem1.Enabled = False
                 DeleteToolStripMenuItem1.Enabled = False
             End If
-            rtb = Nothing
         Catch
 
         End Try
@@ -433,8 +431,8 @@ Partial Public Class FrmMain
             If CurrentLineIndent > 0 Then
                 ' Tabs go only after line feeds, so the first line is not indented; it lands at
                 ' the cursor, which already has the current line's indent.
-                sb.Replace(vbLf, vbLf & New String(Chr(9), CurrentLineIndent))
-                AfterCursor = AfterCursor.Replace(vbLf, vbLf & New String(Chr(9), CurrentLineIndent))
+                sb.Replace(vbLf, vbLf & New String(vbTab, CurrentLineIndent))
+                AfterCursor = AfterCursor.Replace(vbLf, vbLf & New String(vbTab, CurrentLineIndent))
             End If
 
             'Insert the text. The box gives the cursor's place after the part before it, as it
@@ -449,8 +447,6 @@ Partial Public Class FrmMain
 
             rtb.ResumeLayout()
             rtb.Focus()
-
-            rtb = Nothing
         ElseIf type Is GetType(String) Then
 
             Try
@@ -465,7 +461,7 @@ Partial Public Class FrmMain
                 'Mimic copying indentation from previous line
                 Dim CurrentLineIndent = rtb.GetCurrentLineIndentLevel
                 If CurrentLineIndent > 0 Then
-                    templateText = templateText.Replace(vbLf, vbLf & New String(Chr(9), CurrentLineIndent))
+                    templateText = templateText.Replace(vbLf, vbLf & New String(vbTab, CurrentLineIndent))
                 End If
 
                 rtb.SuspendLayout()

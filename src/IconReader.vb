@@ -46,7 +46,7 @@ Module IconReader
     End Function
 
     ''' <summary>
-    ''' Large must stay 0 because ExtractIcon tests size = 0 to choose the large handle.
+    ''' Which of the two icon sizes the functions above return.
     ''' </summary>
     Public Enum IconSize As Integer
         Large
@@ -77,8 +77,8 @@ Module IconReader
         ' Asks for one icon and receives both a large and a small handle for it.
         Shell32.ExtractIconEx(filePath, index, bigicon, smallicon, 1)
         Try
-            ' A size of 0 is IconSize.Large. Any failure here returns Nothing.
-            Return Drawing.Icon.FromHandle(If(size = 0, bigicon, smallicon)).Clone
+            ' Any failure here returns Nothing.
+            Return Drawing.Icon.FromHandle(If(size = IconSize.Large, bigicon, smallicon)).Clone
         Catch ex As Exception
             Return Nothing
         Finally

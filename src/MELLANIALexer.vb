@@ -185,11 +185,11 @@ Public Class MELLANIALexer
                 Advance()
                 ContentStart = TextOffset
 
-                If Character = ChrW(34) OrElse Character = "\"c Then
+                If Character = """"c OrElse Character = "\"c Then
                     Advance()
                     ContentStart = TextOffset
                 End If
-            ElseIf Character = ChrW(34) Then
+            ElseIf Character = """"c Then
                 Advance()
                 Exit While
             Else
@@ -210,7 +210,7 @@ Public Class MELLANIALexer
             ' Returns Chr(0) as a one-character string to signal end of text. An empty quoted
             ' string returns "" instead.
             Return Character
-        ElseIf Character = ChrW(34) Then
+        ElseIf Character = """"c Then
             Advance()
 
             Quotes.Add(TextOffset - 1)
@@ -222,7 +222,7 @@ Public Class MELLANIALexer
         End If
     End Function
 
-    Private Function ReadTokenNotEndOfFile() As Object
+    Private Function ReadTokenNotEndOfFile() As String
         Dim Result As String = ReadToken()
         If Result = Chr(0) Then Throw New Exception("Expected token, but got ""<EOF>"".")
         Return Result
@@ -494,12 +494,12 @@ Public Class MELLANIALexer
                     Result.Append(",")
                 End If
 
-                Dim [Number] As Double
+                Dim Number As Double
                 ' Quotes are already stripped, so a quoted "5" is also written as the number 5.
                 ' Numbers are read and written with a point, whatever the culture.
-                If Double.TryParse(CurrentToken, Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, [Number]) Then
+                If Double.TryParse(CurrentToken, Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, Number) Then
                     ' Numeric
-                    Result.Append([Number].ToString(Globalization.CultureInfo.InvariantCulture))
+                    Result.Append(Number.ToString(Globalization.CultureInfo.InvariantCulture))
                 Else
                     Result.Append("""")
                     Result.Append(CurrentToken)

@@ -89,16 +89,15 @@ Public Class Settings
 			' XmlSerializer cannot write a Font because Font has no parameterless constructor, so
 			' the font is stored as a FontConverter string such as "Courier New, 10pt". The
 			' invariant culture keeps that text the same in every locale: 10.5 points is written
-			' "10.5pt" even where the decimal separator is a comma. _font is the hidden backing
-			' field of the auto-property Font. VB names are case-insensitive, so it is the same
-			' field as _Font, and reading or writing it skips the property accessors.
-			Return TypeDescriptor.GetConverter(GetType(Font)).ConvertToInvariantString(_font)
+			' "10.5pt" even where the decimal separator is a comma. _Font is the hidden backing
+			' field of the auto-property Font; reading or writing it skips the property accessors.
+			Return TypeDescriptor.GetConverter(GetType(Font)).ConvertToInvariantString(_Font)
 		End Get
 		Set(ByVal value As String)
 			' ConvertFromInvariantString returns Object, and the assignment narrows it to Font
 			' implicitly. A string the converter cannot parse throws from here during
 			' deserialisation.
-			_font = TypeDescriptor.GetConverter(GetType(Font)).ConvertFromInvariantString(value)
+			_Font = TypeDescriptor.GetConverter(GetType(Font)).ConvertFromInvariantString(value)
 		End Set
 	End Property
 
