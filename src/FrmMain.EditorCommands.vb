@@ -1,10 +1,6 @@
 Partial Public Class FrmMain
     Inherits System.Windows.Forms.Form
 
-#Region "Properties"
-
-#End Region
-
 #Region "Editor"
     Private Sub OpenToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles OpenToolStripMenuItem.Click, TSBOpen.Click
         Using OFD As New OpenFileDialog
